@@ -10,4 +10,11 @@ Public Class TVProgressForm
         ' Set on each activation rather than at load, so after the form is shown.
         Me.myBar.AutoProgress = True
     End Sub
+
+    ''' <summary>
+    ''' The dialog runs on its own thread; Close is passed to that thread when called from another.
+    ''' </summary>
+    Public Shadows Sub Close()
+        If Me.InvokeRequired Then Me.Invoke(New MethodInvoker(AddressOf Close)) Else MyBase.Close()
+    End Sub
 End Class

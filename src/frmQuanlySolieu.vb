@@ -85,6 +85,7 @@ Public Class frmQuanlySolieu
             DanhSachDatabase()
         Catch ex As System.Exception
             blnKetNoi = False
+            TinhTrang()
             MsgBox(ex.Message, MsgBoxStyle.Critical)
 
         End Try
@@ -421,9 +422,8 @@ Public Class frmQuanlySolieu
         lblKetQuaBaoCaoUpdate.Text = ""
         FileOpen(1, sFileBC, OpenMode.Input)
         While Not EOF(1)
-            ' LineInput drops line breaks, so the returned report is every line joined with no
-            ' separator.
-            sBaoCao = sBaoCao & LineInput(1)
+            ' LineInput drops line breaks, so one is put back after each line.
+            sBaoCao = sBaoCao & LineInput(1) & vbCrLf
         End While
         ' Thực hiện cú pháp đóng file.
         FileClose(1)
@@ -527,7 +527,7 @@ Public Class frmQuanlySolieu
             ' gives log "D:\Data\Ketoan.ldf" and database name "Ketoan".
             txtLdfFile.Text = txtMdfFile.Text.Replace(".mdf", ".ldf")
             Dim str As String = .FileName.Replace(".mdf", "")
-            Dim strArray() As String = str.Split("\")
+            Dim strArray() As String = str.Split(New Char() {"\"c, "/"c})
             txtAttacheddatabase.Text = strArray.GetValue(strArray.Length - 1)
 
         End With
@@ -598,8 +598,7 @@ Public Class frmQuanlySolieu
     Public Sub ChangeSystemInfo()
         Dim strFile As String = System.Windows.Forms.Application.StartupPath & "\Config.ini"
         ' Deleting and recreating writes only the keys below, so any other lines in the file are
-        ' lost. NgonNgu is always written as VN. NamLamViec is the value loaded at start-up, not
-        ' the year chosen on the form.
+        ' lost. NgonNgu is always written as VN. NamLamViec is the year chosen on the form.
         File.Delete(strFile)
         Dim objStream As StreamWriter = File.CreateText(strFile)
         objStream.WriteLine("[Config]")
@@ -608,7 +607,7 @@ Public Class frmQuanlySolieu
         objStream.WriteLine("UID=" & txtUID.Text)
         objStream.WriteLine("PWD=" & txtPwd.Text)
         objStream.WriteLine("NgonNgu=" & "VN")
-        objStream.WriteLine("NamLamViec=" & iNamLamViec)
+        objStream.WriteLine("NamLamViec=" & cboNamLamViec.Text)
         objStream.WriteLine("BaoCao=" & System.IO.Directory.GetParent(System.Windows.Forms.Application.StartupPath).FullName & "\Reports")
         objStream.Flush()
         objStream.Close()

@@ -1,0 +1,6 @@
+''' <summary>
+''' Nút lệnh dùng chung của các form.
+''' </summary>
+Public Class TVButton
+    Inherits Button
+End Class
