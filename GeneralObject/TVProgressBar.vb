@@ -18,6 +18,7 @@ Public Class TVProgressBar
     Private mNormalImage As Image
     Private mPointImage As Image
     Private iPosition As Integer
+    Private bAutoProgress As Boolean
     Private WithEvents mTimer As New Timer
 
     Public Sub New()
@@ -73,14 +74,26 @@ Public Class TVProgressBar
 
     Public Property AutoProgress() As Boolean
         Get
-            Return mTimer.Enabled
+            Return bAutoProgress
         End Get
         Set(ByVal Value As Boolean)
-            ' Timer chạy trên luồng bật nó: tắt rồi bật lại để theo luồng của lần hiện form này.
-            mTimer.Enabled = False
-            mTimer.Enabled = Value
+            bAutoProgress = Value
+            ChayTimer()
         End Set
     End Property
+
+    Protected Overrides Sub OnVisibleChanged(ByVal e As EventArgs)
+        MyBase.OnVisibleChanged(e)
+        ChayTimer()
+    End Sub
+
+    ''' <summary>
+    ''' Timer chạy trên luồng bật nó, nên được bật lại trên luồng đang hiện thanh mỗi lần thanh hiện ra.
+    ''' </summary>
+    Private Sub ChayTimer()
+        mTimer.Enabled = False
+        mTimer.Enabled = bAutoProgress AndAlso Visible
+    End Sub
 
     Private Sub mTimer_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles mTimer.Tick
         If iPosition >= 100 Then Position = 0 Else Position = iPosition + 5

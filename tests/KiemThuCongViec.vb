@@ -242,9 +242,11 @@ Public Class KiemThuCongViec
     <Test>
     Public Sub TienTrinh_ChayRoiDongSauMoiViec()
         frm = MoForm()
-        Bam(frm, "btnKetNoiSQL")
-        Cho(500)
-        Assert.That(TienTrinhChay, [Is].EqualTo({True, True}))
+        For i As Integer = 1 To 4
+            Bam(frm, "btnKetNoiSQL")
+            Cho(300)
+        Next
+        Assert.That(TienTrinhChay, [Is].EqualTo({True, True, True, True, True}))
         Assert.That(Application.OpenForms.OfType(Of TVProgressForm)().Any(Function(f) f.Visible), [Is].False)
     End Sub
 
