@@ -35,6 +35,17 @@ Public Module HoTro
         Return frm
     End Function
 
+    ''' <summary>
+    ''' Huỷ form của test rồi dọn ngay các đối tượng GDI+ của nó, để finalizer không chạy cùng lúc với
+    ''' form của test sau (libgdiplus không an toàn đa luồng).
+    ''' </summary>
+    Public Sub HuyForm(ByRef frm As Form)
+        If frm IsNot Nothing Then frm.Dispose()
+        frm = Nothing
+        GC.Collect()
+        GC.WaitForPendingFinalizers()
+    End Sub
+
     Public Function Tim(Of T As Control)(ByVal frm As Form, ByVal sTen As String) As T
         Return CType(frm.Controls.Find(sTen, True)(0), T)
     End Function
@@ -60,10 +71,14 @@ Public Module HoTro
     End Sub
 
     Public Sub ChayXdotool(ByVal sThamSo As String)
-        Dim p As Process = Process.Start("xdotool", sThamSo)
-        While Not p.HasExited
-            Cho(100)
-        End While
+        ' xdotool dừng với mã 1 khi một cửa sổ bị huỷ lúc nó đang duyệt cây cửa sổ: chạy lại.
+        For iLan As Integer = 1 To 3
+            Dim p As Process = Process.Start("timeout", "30 xdotool " & sThamSo)
+            While Not p.HasExited
+                Cho(100)
+            End While
+            If p.ExitCode <> 1 Then Return
+        Next
     End Sub
 
     Private Sub ChonTab(ByVal ctl As Control)

@@ -3,12 +3,11 @@
 ''' </summary>
 <TestFixture>
 Public Class KiemThuCongViec
-    Private frm As frmQuanlySolieu
+    Private frm As Form
 
     <TearDown>
     Public Sub DongForm()
-        If frm IsNot Nothing Then frm.Dispose()
-        frm = Nothing
+        HuyForm(frm)
     End Sub
 
     <Test>
@@ -211,8 +210,13 @@ Public Class KiemThuCongViec
         Try
             ' Bấm OK ở thông báo kết nối, rồi Alt+T (nút "&Thoát") trên cửa sổ chính.
             ChayXdotool("search --sync --onlyvisible --name ^DataMaintain$ windowactivate --sync key Return")
-            ChayXdotool("sleep 1 key alt+t")
-            Assert.That(p.WaitForExit(20000), [Is].True)
+            ' Tên tiếng Việt của cửa sổ chính chỉ so được theo từng byte.
+            ' Phím có thể đến trước khi cửa sổ nhận focus: thử lại tối đa 3 lần.
+            For iLan As Integer = 1 To 3
+                ChayXdotool("search --sync --onlyvisible --maxdepth 2 --name ^Qu.*li.*u$ windowactivate --sync sleep 0.5 key alt+t")
+                If p.WaitForExit(5000) Then Exit For
+            Next
+            Assert.That(p.HasExited, [Is].True)
             Assert.That(p.ExitCode, [Is].EqualTo(0))
         Finally
             If Not p.HasExited Then p.Kill()

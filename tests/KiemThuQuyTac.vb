@@ -3,12 +3,11 @@
 ''' </summary>
 <TestFixture>
 Public Class KiemThuQuyTac
-    Private frm As frmQuanlySolieu
+    Private frm As Form
 
     <TearDown>
     Public Sub DongForm()
-        If frm IsNot Nothing Then frm.Dispose()
-        frm = Nothing
+        HuyForm(frm)
     End Sub
 
     <Test>
