@@ -172,12 +172,14 @@ Public Module HoTro
     End Sub
 
     ''' <summary>
-    ''' Chép bộ số liệu mẫu vào thư mục mới; file dữ liệu mang tên sTen.
+    ''' Chép bộ số liệu mẫu (cả thư mục SqlFile) vào thư mục mới; file dữ liệu mang tên sTen.
     ''' </summary>
     Public Function ChepMau(ByVal sTen As String) As String
         Dim sThuMuc As String = ThuMucTam()
         File.Copy(Path.Combine(ThuMucMau, "Ketoan.mdf"), Path.Combine(sThuMuc, sTen & ".mdf"))
         File.Copy(Path.Combine(ThuMucMau, "Ketoan.ldf"), Path.Combine(sThuMuc, sTen & ".ldf"))
+        Directory.CreateDirectory(Path.Combine(sThuMuc, "SqlFile"))
+        File.Copy(Path.Combine(ThuMucMau, "SqlFile", "sp_TaoMessage.sql"), Path.Combine(sThuMuc, "SqlFile", "sp_TaoMessage.sql"))
         Return sThuMuc
     End Function
 

@@ -116,8 +116,6 @@ Public Class KiemThuCongViec
     Public Sub TaoBoSoLieu_TuMauVaXoaDuLieuDemo()
         XoaDatabase("Ketoan_TST_2011")
         Dim sMau As String = ChepMau("Ketoan")
-        Directory.CreateDirectory(Path.Combine(sMau, "SqlFile"))
-        File.Copy(Path.Combine(ThuMucMau, "SqlFile", "sp_TaoMessage.sql"), Path.Combine(sMau, "SqlFile", "sp_TaoMessage.sql"))
         frm = MoForm()
         Tim(Of TextBox)(frm, "txtSampleFolder").Text = sMau
         Tim(Of TextBox)(frm, "txtTenCongTyMoi").Text = "Công ty Thử"

@@ -38,8 +38,6 @@ Public Class KiemThuQuyTac
     Public Sub TaoBoSoLieu_KhongDanhDauXoaDemo_GiuDuLieuMau()
         XoaDatabase("Ketoan_KX_2012")
         Dim sMau As String = ChepMau("Ketoan")
-        Directory.CreateDirectory(Path.Combine(sMau, "SqlFile"))
-        File.Copy(Path.Combine(ThuMucMau, "SqlFile", "sp_TaoMessage.sql"), Path.Combine(sMau, "SqlFile", "sp_TaoMessage.sql"))
         frm = MoForm()
         Tim(Of TextBox)(frm, "txtSampleFolder").Text = sMau
         Tim(Of ComboBox)(frm, "cboNamLamViec").Text = "2012"
