@@ -5,6 +5,8 @@ Imports Npgsql
 ''' </summary>
 Public Class DataOperation
     Private sConnectionString As String
+    ' Mỗi kết quả một tên riêng: lưới dữ liệu giữ kiểu bảng cũ khi bảng mới cùng tên.
+    Private Shared iSoKetQua As Integer
 
     ''' <param name="sConnectionString">"server=…;uid=…;pwd=…;database=…"</param>
     Public Sub New(ByVal sConnectionString As String)
@@ -15,7 +17,7 @@ Public Class DataOperation
     ''' Chạy câu lệnh và trả về các dòng kết quả. Lỗi được ném ra cho form hiển thị.
     ''' </summary>
     Public Function Table(ByVal sSQL As String) As DataTable
-        Dim dtResult As New DataTable("KetQua")
+        Dim dtResult As New DataTable("KetQua" & Threading.Interlocked.Increment(iSoKetQua))
         Using cnn As New NpgsqlConnection(sConnectionString)
             Using da As New NpgsqlDataAdapter(sSQL, cnn)
                 da.Fill(dtResult)

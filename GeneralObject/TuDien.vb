@@ -56,9 +56,6 @@ Public Class TuDien
             ' Chỉ gán khi chữ thay đổi, để không gây sự kiện của ComboBox.
             Dim strText As String = ChuyenDoi(ctl.Text)
             If strText <> ctl.Text Then ctl.Text = strText
-            If TypeOf ctl Is DataGrid Then
-                CType(ctl, DataGrid).CaptionText = ChuyenDoi(CType(ctl, DataGrid).CaptionText)
-            End If
             ChuyenDoiControl(ctl.Controls)
         Next
     End Sub

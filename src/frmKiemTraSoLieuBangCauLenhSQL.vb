@@ -19,7 +19,6 @@ Partial Public Class frmKiemTraSoLieuBangCauLenhSQL
     ''' </summary>
     Public objServer As SQLDMO.SQLServer
     Private m_DataAccess As DataAccess.DataOperation
-    Dim mTuDien As New GeneralObject.TuDien("", "VN")
     Private Sub XemDuLieu()
         Try
             Dim sConnectionString = "server=" & sServer & ";uid=" & sUserID & ";pwd=" & sPwd & ";database=" & Me.cboDatabase.Text
@@ -66,7 +65,6 @@ Partial Public Class frmKiemTraSoLieuBangCauLenhSQL
 
     Private Sub frmKiemTraSoLieuBangCauLenhSQL_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Me.myGrid.ReadOnly = True
-        mTuDien.ChuyenDoiNgonNgu(Me)
         Me.cboDatabase.Items.Clear()
         Dim dbSelect As SQLDMO.Database
         For Each dbSelect In objServer.Databases

@@ -598,7 +598,7 @@ Public Class frmQuanlySolieu
     Public Sub ChangeSystemInfo()
         Dim strFile As String = System.Windows.Forms.Application.StartupPath & "\Config.ini"
         ' Deleting and recreating writes only the keys below, so any other lines in the file are
-        ' lost. NgonNgu is always written as VN. NamLamViec is the year chosen on the form.
+        ' lost. NgonNgu is the language read at start-up. NamLamViec is the year chosen on the form.
         File.Delete(strFile)
         Dim objStream As StreamWriter = File.CreateText(strFile)
         objStream.WriteLine("[Config]")
@@ -606,7 +606,7 @@ Public Class frmQuanlySolieu
         objStream.WriteLine("Database=" & txtDataName.Text)
         objStream.WriteLine("UID=" & txtUID.Text)
         objStream.WriteLine("PWD=" & txtPwd.Text)
-        objStream.WriteLine("NgonNgu=" & "VN")
+        objStream.WriteLine("NgonNgu=" & sNgonNgu)
         objStream.WriteLine("NamLamViec=" & cboNamLamViec.Text)
         objStream.WriteLine("BaoCao=" & System.IO.Directory.GetParent(System.Windows.Forms.Application.StartupPath).FullName & "\Reports")
         objStream.Flush()

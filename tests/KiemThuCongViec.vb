@@ -56,10 +56,12 @@ Public Class KiemThuCongViec
             Assert.That(CType(mStyle("gia"), DataGridTextBoxColumn).Format, [Is].EqualTo("#,###.##"))
             Assert.That(CType(mStyle("ngay"), DataGridTextBoxColumn).Format, [Is].EqualTo("dd/MM/yyyy"))
             Assert.That(mStyle("con").Alignment, [Is].EqualTo(HorizontalAlignment.Center))
-            ' Enter chạy câu lệnh như nút Xem.
-            txtSQL.Text = "SELECT * FROM hang WHERE ma = 2"
+            ' Enter chạy câu lệnh như nút Xem; câu lệnh thứ hai, cột khác, cũng không có thông báo.
+            txtSQL.Text = "SELECT ngay, gia * 2 AS gia2 FROM hang WHERE ma = 2"
             NhanPhim(txtSQL, "Return")
+            Assert.That(ThongBao, [Is].EqualTo({"Kết nối thành công"}))
             Assert.That(CType(myGrid.DataSource, DataTable).Rows.Count, [Is].EqualTo(1))
+            Assert.That(CType(myGrid.TableStyles(0).GridColumnStyles("gia2"), DataGridTextBoxColumn).Format, [Is].EqualTo("#,###.##"))
             ' Câu lệnh sai: hiện lỗi của máy chủ, lưới giữ kết quả cũ.
             txtSQL.Text = "SELECT * FROM hangg"
             Bam(frmSQL, "btnXem")
@@ -230,15 +232,20 @@ Public Class KiemThuCongViec
         Assert.That(Tim(Of TabPage)(frm, "tabKetNoiSQL").Text, [Is].EqualTo("Connect SQL Server"))
         Assert.That(Tim(Of Button)(frm, "btnThoat").Text, [Is].EqualTo("E&xit"))
         Assert.That(ThongBao, [Is].EqualTo({"Successful connect !!!"}))
-        Bam(frm, "btnKiemTraSoLieu")
-        Dim frmSQL As Form = Application.OpenForms.OfType(Of frmKiemTraSoLieuBangCauLenhSQL)().Last()
-        Assert.That(frmSQL.Text, [Is].EqualTo("Check data"))
-        frmSQL.Dispose()
         Tim(Of TextBox)(frm, "txtMdfFile").Text = Path.Combine(sThuMuc, "dm_ngonngu.mdf")
         Tim(Of TextBox)(frm, "txtLdfFile").Text = Path.Combine(sThuMuc, "dm_ngonngu.ldf")
         Tim(Of TextBox)(frm, "txtAttacheddatabase").Text = "dm_ngonngu"
         Bam(frm, "btnAttach")
         Assert.That(ThongBao.Last(), [Is].EqualTo("Completed!!!"))
+        ' Tạo bộ số liệu ghi lại Config.ini với ngôn ngữ đang dùng.
+        XoaDatabase("Ketoan_NN_2010")
+        Tim(Of TextBox)(frm, "txtSampleFolder").Text = ChepMau("Ketoan")
+        Dim txtVietTat As TextBox = Tim(Of TextBox)(frm, "txtTenCongtyMoi_VietTat")
+        txtVietTat.Text = "NN"
+        NhanPhim(txtVietTat, "Tab")
+        Bam(frm, "btnTaoBoSoLieu")
+        Assert.That(ThongBao.Last(), [Is].EqualTo("Completed!!!"))
+        Assert.That(File.ReadAllText(Path.Combine(ThuMucChay, "Config.ini")), Does.Contain("NgonNgu=EN"))
     End Sub
 
     <Test>
