@@ -183,6 +183,33 @@ Public Module HoTro
         Return sThuMuc
     End Function
 
+    ''' <summary>
+    ''' Điền tab Attach với một bản chép mẫu mới mang tên sTen; trả về thư mục của nó.
+    ''' </summary>
+    Public Function DienAttach(ByVal frm As Form, ByVal sTen As String) As String
+        XoaDatabase(sTen)
+        Dim sThuMuc As String = ChepMau(sTen)
+        Tim(Of TextBox)(frm, "txtMdfFile").Text = Path.Combine(sThuMuc, sTen & ".mdf")
+        Tim(Of TextBox)(frm, "txtLdfFile").Text = Path.Combine(sThuMuc, sTen & ".ldf")
+        Tim(Of TextBox)(frm, "txtAttacheddatabase").Text = sTen
+        Return sThuMuc
+    End Function
+
+    ''' <summary>
+    ''' Điền tab "Tạo bộ số liệu" với một bản chép mẫu mới, năm và tên viết tắt (Tab điền tên và
+    ''' file của database Ketoan_viếttắt_năm); trả về thư mục mẫu.
+    ''' </summary>
+    Public Function DienTaoBoSoLieu(ByVal frm As Form, ByVal sVietTat As String, ByVal sNam As String) As String
+        XoaDatabase("Ketoan_" & sVietTat & "_" & sNam)
+        Dim sMau As String = ChepMau("Ketoan")
+        Tim(Of TextBox)(frm, "txtSampleFolder").Text = sMau
+        Tim(Of ComboBox)(frm, "cboNamLamViec").Text = sNam
+        Dim txtVietTat As TextBox = Tim(Of TextBox)(frm, "txtTenCongtyMoi_VietTat")
+        txtVietTat.Text = sVietTat
+        NhanPhim(txtVietTat, "Tab")
+        Return sMau
+    End Function
+
     Public Function ThuMucTam() As String
         Dim sThuMuc As String = Path.Combine(Path.GetTempPath(), "DataMaintainTest", Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(sThuMuc)

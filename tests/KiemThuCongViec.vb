@@ -99,12 +99,8 @@ Public Class KiemThuCongViec
 
     <Test>
     Public Sub Detach_GhiLaiFileMdfVaGoDatabase()
-        XoaDatabase("dm_detach")
-        Dim sThuMuc As String = ChepMau("dm_detach")
         frm = MoForm()
-        Tim(Of TextBox)(frm, "txtMdfFile").Text = sThuMuc & "\dm_detach.mdf"
-        Tim(Of TextBox)(frm, "txtLdfFile").Text = sThuMuc & "\dm_detach.ldf"
-        Tim(Of TextBox)(frm, "txtAttacheddatabase").Text = "dm_detach"
+        Dim sThuMuc As String = DienAttach(frm, "dm_detach")
         Bam(frm, "btnAttach")
         TruyVan("dm_detach", "INSERT INTO DM_KhoHang VALUES ('K9', @p0)", "Kho mới")
         Tim(Of ComboBox)(frm, "cboDatabaseDetach").Text = "dm_detach"
@@ -116,15 +112,9 @@ Public Class KiemThuCongViec
 
     <Test>
     Public Sub TaoBoSoLieu_TuMauVaXoaDuLieuDemo()
-        XoaDatabase("Ketoan_TST_2011")
-        Dim sMau As String = ChepMau("Ketoan")
         frm = MoForm()
-        Tim(Of TextBox)(frm, "txtSampleFolder").Text = sMau
+        Dim sMau As String = DienTaoBoSoLieu(frm, "TST", "2011")
         Tim(Of TextBox)(frm, "txtTenCongTyMoi").Text = "Công ty Thử"
-        Tim(Of ComboBox)(frm, "cboNamLamViec").Text = "2011"
-        Dim txtVietTat As TextBox = Tim(Of TextBox)(frm, "txtTenCongtyMoi_VietTat")
-        txtVietTat.Text = "TST"
-        NhanPhim(txtVietTat, "Tab")
         Assert.That(Tim(Of TextBox)(frm, "txtDataName").Text, [Is].EqualTo("Ketoan_TST_2011"))
         Assert.That(Tim(Of TextBox)(frm, "txtDataFile").Text, [Is].EqualTo(sMau & "\TST\2011\Ketoan_TST_2011.mdf"))
         Bam(frm, "btnTaoBoSoLieu")
@@ -225,24 +215,16 @@ Public Class KiemThuCongViec
 
     <Test>
     Public Sub NgonNgu_TiengAnhKhiNgonNguEN()
-        XoaDatabase("dm_ngonngu")
-        Dim sThuMuc As String = ChepMau("dm_ngonngu")
         frm = MoForm(ConfigGoc.Replace("NgonNgu=VN", "NgonNgu=EN"))
         Assert.That(frm.Text, [Is].EqualTo("Database management"))
         Assert.That(Tim(Of TabPage)(frm, "tabKetNoiSQL").Text, [Is].EqualTo("Connect SQL Server"))
         Assert.That(Tim(Of Button)(frm, "btnThoat").Text, [Is].EqualTo("E&xit"))
         Assert.That(ThongBao, [Is].EqualTo({"Successful connect !!!"}))
-        Tim(Of TextBox)(frm, "txtMdfFile").Text = Path.Combine(sThuMuc, "dm_ngonngu.mdf")
-        Tim(Of TextBox)(frm, "txtLdfFile").Text = Path.Combine(sThuMuc, "dm_ngonngu.ldf")
-        Tim(Of TextBox)(frm, "txtAttacheddatabase").Text = "dm_ngonngu"
+        DienAttach(frm, "dm_ngonngu")
         Bam(frm, "btnAttach")
         Assert.That(ThongBao.Last(), [Is].EqualTo("Completed!!!"))
         ' Tạo bộ số liệu ghi lại Config.ini với ngôn ngữ đang dùng.
-        XoaDatabase("Ketoan_NN_2010")
-        Tim(Of TextBox)(frm, "txtSampleFolder").Text = ChepMau("Ketoan")
-        Dim txtVietTat As TextBox = Tim(Of TextBox)(frm, "txtTenCongtyMoi_VietTat")
-        txtVietTat.Text = "NN"
-        NhanPhim(txtVietTat, "Tab")
+        DienTaoBoSoLieu(frm, "NN", "2010")
         Bam(frm, "btnTaoBoSoLieu")
         Assert.That(ThongBao.Last(), [Is].EqualTo("Completed!!!"))
         Assert.That(File.ReadAllText(Path.Combine(ThuMucChay, "Config.ini")), Does.Contain("NgonNgu=EN"))

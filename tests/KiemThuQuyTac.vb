@@ -22,13 +22,8 @@ Public Class KiemThuQuyTac
 
     <Test>
     Public Sub Attach_ThieuFileLdf_BaoLoiVaKhongTaoDatabase()
-        XoaDatabase("dm_thieuldf")
-        Dim sThuMuc As String = ChepMau("dm_thieuldf")
-        File.Delete(Path.Combine(sThuMuc, "dm_thieuldf.ldf"))
         frm = MoForm()
-        Tim(Of TextBox)(frm, "txtMdfFile").Text = Path.Combine(sThuMuc, "dm_thieuldf.mdf")
-        Tim(Of TextBox)(frm, "txtLdfFile").Text = Path.Combine(sThuMuc, "dm_thieuldf.ldf")
-        Tim(Of TextBox)(frm, "txtAttacheddatabase").Text = "dm_thieuldf"
+        File.Delete(Path.Combine(DienAttach(frm, "dm_thieuldf"), "dm_thieuldf.ldf"))
         Bam(frm, "btnAttach")
         Assert.That(ThongBao.Last(), Does.Contain("dm_thieuldf.ldf"))
         Assert.That(CoDatabase("dm_thieuldf"), [Is].False)
@@ -36,13 +31,8 @@ Public Class KiemThuQuyTac
 
     <Test>
     Public Sub TaoBoSoLieu_KhongDanhDauXoaDemo_GiuDuLieuMau()
-        XoaDatabase("Ketoan_KX_2012")
-        Dim sMau As String = ChepMau("Ketoan")
         frm = MoForm()
-        Tim(Of TextBox)(frm, "txtSampleFolder").Text = sMau
-        Tim(Of ComboBox)(frm, "cboNamLamViec").Text = "2012"
-        Tim(Of TextBox)(frm, "txtTenCongtyMoi_VietTat").Text = "KX"
-        NhanPhim(Tim(Of TextBox)(frm, "txtTenCongtyMoi_VietTat"), "Tab")
+        DienTaoBoSoLieu(frm, "KX", "2012")
         Tim(Of CheckBox)(frm, "chkXoaSoLieuDemo").Checked = False
         Bam(frm, "btnTaoBoSoLieu")
         Assert.That(ThongBao.Last(), [Is].EqualTo("Hoàn tất!!!"))
