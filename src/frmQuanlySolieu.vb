@@ -64,6 +64,8 @@ Public Class frmQuanlySolieu
         System.Threading.Thread.Sleep(0)
         'Kết nối đến SQLSERVER
         Try
+            ' The connection of the previous server object is closed before it is replaced.
+            If blnKetNoi Then objServer.DisConnect()
             objServer = New SQLServerClass
 
             Try
@@ -168,7 +170,7 @@ Public Class frmQuanlySolieu
             End If
 
             TaoBoSoLieuTuFileMdfLdf(txtDataFile.Text, txtDataLog.Text, txtDataName.Text)
-            ThucthiSQLFile(txtSampleFolder.Text & "\SqlFile\sp_TaoMessage.sql")
+            ThucthiSQLFile(txtSampleFolder.Text & "\SqlFile\sp_TaoMessage.sql", txtDataName.Text)
             Dim mDatabase As SQLDMO.Database = objServer.Databases.Item(txtDataName.Text)
             ' This updates every row of Sys_ThongTinKhachHang. Single quotes are doubled inside
             ' the literals. CInt throws on a non-numeric year before any SQL runs. The server name
@@ -300,23 +302,23 @@ Public Class frmQuanlySolieu
                 Exit Sub
             End If
         End If
-        Dim mBackupDevice As SQLDMO.BackupDevice
-        For Each mBackupDevice In objServer.BackupDevices
-            If mBackupDevice.Name = strBackupDevice Then
-                mBackupDevice.Remove()
-                Exit For
-            End If
-        Next
-        mBackupDevice = New SQLDMO.BackupDevice
-        With mBackupDevice
-            .Name = strBackupDevice
-            .PhysicalLocation = txtRestoreFile.Text
-            .Type = SQLDMO_DEVICE_TYPE.SQLDMODevice_DiskDump
-        End With
-        objServer.BackupDevices.Add(mBackupDevice)
-
-        Dim mRestore As New SQLDMO.Restore
         Try
+            Dim mBackupDevice As SQLDMO.BackupDevice
+            For Each mBackupDevice In objServer.BackupDevices
+                If mBackupDevice.Name = strBackupDevice Then
+                    mBackupDevice.Remove()
+                    Exit For
+                End If
+            Next
+            mBackupDevice = New SQLDMO.BackupDevice
+            With mBackupDevice
+                .Name = strBackupDevice
+                .PhysicalLocation = txtRestoreFile.Text
+                .Type = SQLDMO_DEVICE_TYPE.SQLDMODevice_DiskDump
+            End With
+            objServer.BackupDevices.Add(mBackupDevice)
+
+            Dim mRestore As New SQLDMO.Restore
             With mRestore
                 .Database = txtDatabaseRestore.Text
                 .Devices = mBackupDevice.Name
@@ -359,9 +361,9 @@ Public Class frmQuanlySolieu
         System.Threading.Thread.Sleep(0)
         Try
             If sNgonNgu = "VN" Then
-                MsgBox("Hoàn tất!Kết quả thực hiện:" & Chr(13) & ThucthiSQLFile(txtUpdateFile.Text))
+                MsgBox("Hoàn tất!Kết quả thực hiện:" & Chr(13) & ThucthiSQLFile(txtUpdateFile.Text, cboDatabaseUpdate.Text))
             Else
-                MsgBox("Complete!" & Chr(13) & ThucthiSQLFile(txtUpdateFile.Text))
+                MsgBox("Complete!" & Chr(13) & ThucthiSQLFile(txtUpdateFile.Text, cboDatabaseUpdate.Text))
             End If
         Catch ex As System.Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical)
@@ -406,16 +408,15 @@ Public Class frmQuanlySolieu
         ' SQL-DMO takes the file list as bracketed names separated by a space, here "[mdf] [ldf]".
         objServer.AttachDB(strDatabaseName, "[" & strFileMdf & "]" & " [" & strFileLdf & "]")
     End Sub
-    Private Function ThucthiSQLFile(ByVal sSQLFile As String) As String
+    Private Function ThucthiSQLFile(ByVal sSQLFile As String, ByVal sTenDatabase As String) As String
         ' The report path is the script path minus its last four characters plus "_rpt.txt", so
         ' "D:\Up\fix.sql" gives "D:\Up\fix_rpt.txt". A path shorter than four characters throws
         ' here.
         Dim sFileBC As String = sSQLFile.Substring(0, sSQLFile.Length - 4) & "_rpt.txt"
 
-        ' Server, login and password come from the values read out of Config.ini, not from the
-        ' text boxes. The target database is always the text of cboDatabaseUpdate, whichever
-        ' button calls this.
-        Dim sCauLenh As String = "osql -S " & QuoteArg(sServer) & " -U " & QuoteArg(sUID) & " -P " & QuoteArg(sPwd) & " -d " & QuoteArg(cboDatabaseUpdate.Text) & " -i " & QuoteArg(sSQLFile) & " -o " & QuoteArg(sFileBC)
+        ' Server, login and password are those of the connection made from the text boxes. The
+        ' target database is the one the caller names.
+        Dim sCauLenh As String = "osql -S " & QuoteArg(cboServer.Text) & " -U " & QuoteArg(txtUID.Text) & " -P " & QuoteArg(txtPwd.Text) & " -d " & QuoteArg(sTenDatabase) & " -i " & QuoteArg(sSQLFile) & " -o " & QuoteArg(sFileBC)
         ' Waiting for osql to exit is what makes the report file exist before it is opened below.
         Shell(sCauLenh, AppWinStyle.Hide, True)
         Dim sBaoCao As String
@@ -523,10 +524,10 @@ Public Class frmQuanlySolieu
             .Filter = "*.mdf|*.mdf"
             .ShowDialog()
             txtMdfFile.Text = .FileName
-            ' Replace is case-sensitive and changes every ".mdf" in the path. "D:\Data\Ketoan.mdf"
+            ' Replace ignores case and changes every ".mdf" in the path. "D:\Data\Ketoan.MDF"
             ' gives log "D:\Data\Ketoan.ldf" and database name "Ketoan".
-            txtLdfFile.Text = txtMdfFile.Text.Replace(".mdf", ".ldf")
-            Dim str As String = .FileName.Replace(".mdf", "")
+            txtLdfFile.Text = System.Text.RegularExpressions.Regex.Replace(txtMdfFile.Text, "(?i)\.mdf", ".ldf")
+            Dim str As String = System.Text.RegularExpressions.Regex.Replace(.FileName, "(?i)\.mdf", "")
             Dim strArray() As String = str.Split(New Char() {"\"c, "/"c})
             txtAttacheddatabase.Text = strArray.GetValue(strArray.Length - 1)
 

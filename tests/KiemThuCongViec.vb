@@ -123,6 +123,8 @@ Public Class KiemThuCongViec
         Assert.That(TruyVan("Ketoan_TST_2011", "SELECT TenCty || '|' || NamLamViec || '|' || TenMaySuDung FROM Sys_ThongTinKhachHang"), [Is].EqualTo("Công ty Thử|2011|localhost;"))
         Assert.That(TruyVan("Ketoan_TST_2011", "SELECT count(*) FROM PS_ChungTu"), [Is].EqualTo(0))
         Assert.That(TruyVan("Ketoan_TST_2011", "SELECT count(*) FROM TL_NhanVien"), [Is].EqualTo(0))
+        ' sp_TaoMessage.sql chạy trên database mới, không phải database của tab Update.
+        Assert.That(TruyVan("Ketoan_TST_2011", "SELECT count(*) FROM pg_proc WHERE proname = 'sp_taomessage'"), [Is].EqualTo(1))
         Dim sConfig As String = File.ReadAllText(Path.Combine(ThuMucChay, "Config.ini"))
         Assert.That(sConfig, Does.Contain("Database=Ketoan_TST_2011").And.Contain("NamLamViec=2011"))
         Assert.That(Tim(Of ComboBox)(frm, "cboDatabase").Items, Has.Member("Ketoan_TST_2011"))
@@ -133,7 +135,11 @@ Public Class KiemThuCongViec
         TaoDatabase("dm_update")
         Dim sFile As String = Path.Combine(ThuMucTam(), "capnhat.sql")
         File.WriteAllText(sFile, "CREATE TABLE moi (a integer);" & vbLf & "INSERT INTO moi VALUES (1), (2);" & vbLf)
-        frm = MoForm()
+        ' Mật khẩu trong Config.ini sai: người dùng gõ mật khẩu đúng rồi kết nối; osql chạy với đăng nhập đó.
+        frm = MoForm(ConfigGoc.Replace("PWD=", "PWD=sai"))
+        Dim txtPwd As TextBox = Tim(Of TextBox)(frm, "txtPwd")
+        txtPwd.Text = txtPwd.Text.Substring(3)
+        Bam(frm, "btnKetNoiSQL")
         Tim(Of ComboBox)(frm, "cboDatabaseUpdate").Text = "dm_update"
         Tim(Of TextBox)(frm, "txtUpdateFile").Text = sFile
         Bam(frm, "btnUpdate")

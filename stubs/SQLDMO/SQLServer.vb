@@ -24,6 +24,15 @@ Public Class SQLServer
     End Sub
 
     ''' <summary>
+    ''' Ends the login: the object has to connect again before it is used.
+    ''' </summary>
+    Public Sub DisConnect()
+        sServer = Nothing
+        sLogin = Nothing
+        sPassword = Nothing
+    End Sub
+
+    ''' <summary>
     ''' No service is started here: it connects as Connect does.
     ''' </summary>
     Public Sub Start(ByVal StartMode As Boolean, ByVal Server As String, ByVal Login As String, ByVal Password As String)
