@@ -26,7 +26,7 @@ Partial Public Class frmKiemTraSoLieuBangCauLenhSQL
             Dim sSQL As String
             sSQL = Me.txtSQL.Text
             Dim dtResult As DataTable
-            dtResult = (m_DataAccess.Table(sSQL))
+            dtResult = m_DataAccess.Table(sSQL)
             Me.myGrid.TableStyles.Clear()
             Dim dtgTableStyle As New DataGridTableStyle
             Me.myGrid.TableStyles.AddRange(New DataGridTableStyle() {dtgTableStyle})

@@ -71,9 +71,9 @@ Public Class frmQuanlySolieu
             Try
                 ' If connecting fails, Start(True, ...) tries to start the server service and then
                 ' connect.
-                objServer.Connect(cboServer.Text.ToString, txtUID.Text.ToString, txtPwd.Text.ToString)
+                objServer.Connect(cboServer.Text, txtUID.Text, txtPwd.Text)
             Catch ex As System.Exception
-                objServer.Start(True, cboServer.Text.ToString, txtUID.Text.ToString, txtPwd.Text.ToString)
+                objServer.Start(True, cboServer.Text, txtUID.Text, txtPwd.Text)
             End Try
             If sNgonNgu = "VN" Then
                 MsgBox("Kết nối thành công", MsgBoxStyle.Information)
@@ -361,9 +361,9 @@ Public Class frmQuanlySolieu
         System.Threading.Thread.Sleep(0)
         Try
             If sNgonNgu = "VN" Then
-                MsgBox("Hoàn tất!Kết quả thực hiện:" & Chr(13) & ThucthiSQLFile(txtUpdateFile.Text, cboDatabaseUpdate.Text))
+                MsgBox("Hoàn tất!Kết quả thực hiện:" & vbCr & ThucthiSQLFile(txtUpdateFile.Text, cboDatabaseUpdate.Text))
             Else
-                MsgBox("Complete!" & Chr(13) & ThucthiSQLFile(txtUpdateFile.Text, cboDatabaseUpdate.Text))
+                MsgBox("Complete!" & vbCr & ThucthiSQLFile(txtUpdateFile.Text, cboDatabaseUpdate.Text))
             End If
         Catch ex As System.Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical)
@@ -383,7 +383,7 @@ Public Class frmQuanlySolieu
             ' Enter is turned into Tab so it moves focus. This works form-wide only because
             ' KeyPreview is set.
             e.Handled = False
-            SendKeys.Send(Chr(9))
+            SendKeys.Send(vbTab)
         End If
     End Sub
 
@@ -469,7 +469,7 @@ Public Class frmQuanlySolieu
         myThread.Start()
         System.Threading.Thread.Sleep(0)
         Try
-            Dim mDatabase As New SQLDMO.Database
+            Dim mDatabase As SQLDMO.Database
             mDatabase = objServer.Databases.Item("master")
             ' A target of 0 leaves no free space after shrinking. Any "]" in the name is doubled
             ' so the name stays inside its brackets. The command runs from master.
