@@ -143,7 +143,7 @@ Public Class KiemThuCongViec
         Tim(Of ComboBox)(frm, "cboDatabaseUpdate").Text = "dm_update"
         Tim(Of TextBox)(frm, "txtUpdateFile").Text = sFile
         Bam(frm, "btnUpdate")
-        Assert.That(ThongBao.Last(), [Is].EqualTo("Hoàn tất!Kết quả thực hiện:" & Chr(13) & "CREATE TABLE" & vbCrLf & "INSERT 0 2" & vbCrLf))
+        Assert.That(ThongBao.Last(), [Is].EqualTo("Hoàn tất!Kết quả thực hiện:" & vbCr & "CREATE TABLE" & vbCrLf & "INSERT 0 2" & vbCrLf))
         Assert.That(TruyVan("dm_update", "SELECT count(*) FROM moi"), [Is].EqualTo(2))
     End Sub
 
