@@ -1,7 +1,8 @@
 #!/usr/bin/env bash
 # Stand-in server setup: the machine's PostgreSQL stands in for SQL Server. Starts the local
-# cluster when it is down, then makes the login that src/Config.ini names (with its password)
-# and a database named master when they are missing. Run as root.
+# cluster when it is down (clearing a stale socket lock), then makes the login that
+# src/Config.ini names (with its password) and a database named master when they are missing.
+# Run as root.
 set -e
 cd "$(dirname "$0")/.."
 sUID=$(sed -n 's/^UID=//Ip' src/Config.ini | tr -d '\r')
@@ -10,7 +11,11 @@ if [ -z "$(pg_lsclusters -h)" ]; then
   pg_createcluster "$(ls /usr/lib/postgresql | sort -n | tail -1)" main
 fi
 pg_lsclusters -h | while read -r ver cluster port status rest; do
-  [ "$status" = online ] || pg_ctlcluster "$ver" "$cluster" start
+  if [ "$status" != online ]; then
+    # a socket lock left by a server that did not shut down stops the start
+    rm -f "/var/run/postgresql/.s.PGSQL.$port.lock"
+    pg_ctlcluster "$ver" "$cluster" start
+  fi
 done
 runuser -u postgres -- psql -X -q -v ON_ERROR_STOP=1 -v login="$sUID" -v pass="$sPwd" <<'SQL'
 SELECT format('CREATE ROLE %I LOGIN SUPERUSER PASSWORD %L', :'login', :'pass')
